@@ -11,16 +11,11 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim flag As Boolean = True
 
-        FileOpen(1, loadpath, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1)
-        FileOpen(2, savepath, OpenMode.Random, OpenAccess.Write, OpenShare.Default, 1)
-
         Dim i As Integer
         Dim key As Long = 0
         Dim bt As Byte
         If TextBox1.Text = "" Then
             MsgBox("No Password. Input Password!", MsgBoxStyle.Exclamation)
-            FileClose(1)
-            FileClose(2)
             Exit Sub
         End If
         For i = 1 To Len(TextBox1.Text)
@@ -34,20 +29,26 @@ Public Class Form1
             i = i * -1
         End If
 
-        While Not EOF(1)
-            FileGet(1, bt)
-            key = bt + i
-            If key > 255 Then
-                key = key - 256
-            End If
-            If key < 0 Then
-                key = key + 256
-            End If
-            bt = key
-            FilePut(2, bt)
-        End While
-        FileClose(1)
-        FileClose(2)
+        FileOpen(1, loadpath, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1)
+        Try
+            IO.File.Delete(savepath)
+            FileOpen(2, savepath, OpenMode.Random, OpenAccess.Write, OpenShare.Default, 1)
+            While Not EOF(1)
+                FileGet(1, bt)
+                key = bt + i
+                If key > 255 Then
+                    key = key - 256
+                End If
+                If key < 0 Then
+                    key = key + 256
+                End If
+                bt = key
+                FilePut(2, bt)
+            End While
+        Finally
+            FileClose(1)
+            FileClose(2)
+        End Try
 
         MsgBox("Finished!")
         End

@@ -47,6 +47,7 @@ Public Class CipherTests
     Public Sub EncryptWritesCipFile()
         Dim data() As Byte = {0, 1, 127, 189, 255}
         Dim file As String = NewFile("data.bin", data)
+        IO.File.WriteAllBytes(file & ".cip", New Byte(9) {})
         Dim p As Process = Start(file, "encrypt", "ab")
         CloseMessageBox()
         Assert.True(p.WaitForExit(30000))
