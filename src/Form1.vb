@@ -9,8 +9,6 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim flag As Boolean = True
-
         Dim i As Integer
         Dim key As Long = 0
         Dim bt As Byte
@@ -25,7 +23,7 @@ Public Class Form1
         If i = 0 Then
             i = 128
         End If
-        If cipher = flag Then
+        If cipher Then
             i = i * -1
         End If
 
